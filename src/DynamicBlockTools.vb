@@ -1,0 +1,255 @@
+Imports Autodesk.AutoCAD.ApplicationServices
+Imports Autodesk.AutoCAD.DatabaseServices
+Imports Autodesk.AutoCAD.EditorInput
+Imports Autodesk.AutoCAD.Colors
+
+Partial Public NotInheritable Class DynamicBlockTools
+
+    Private Shared _registros As List(Of Dictionary(Of String, Object))
+
+    Private Sub New()
+    End Sub
+
+
+    ''' <summary>
+    ''' Informacion y propiedades resumidas del objeto Database
+    ''' </summary>
+    Public NotInheritable Class DatabaseSummary
+
+
+        Dim dsiBuilder As DatabaseSummaryInfoBuilder
+        Dim dsiDictionary As Dictionary(Of String, String)
+        Dim dbDWG As Database
+
+        ''' <summary>
+        ''' Takes the database from SingletonHolder201.bho so both constructors share one setup
+        ''' path.
+        ''' </summary>
+        Sub New()
+            MyClass.New(SingletonHolder201.bho())
+        End Sub
+        Sub New(ByVal DWG As Database)
+            dbDWG = DWG
+            ' DWG must not be Nothing; its SummaryInfo is read here, at construction.
+            dsiBuilder = New DatabaseSummaryInfoBuilder(dbDWG.SummaryInfo)
+            dsiDictionary = dsiBuilder.CustomPropertyTable
+        End Sub
+
+    End Class
+
+
+    ''' <summary>
+    ''' Propiedades de un estilo de texto
+    ''' </summary>
+    Partial Public NotInheritable Class AnnotativeStyle
+
+        Dim Nombre As String
+
+        Dim Fuente As String
+
+        Dim Alto As Double
+
+        Dim Ancho As Double
+
+        Dim Oblicua As Double
+
+        Dim annotStateType As AnnotativeStates
+
+        Dim aDibujo As ObjectId
+
+        ''' <summary>
+        ''' Defaults: Alto 0 leaves the style height unfixed, Ancho 1 is an unscaled width factor,
+        ''' Oblicua 0 is upright text, and the style starts annotative.
+        ''' </summary>
+        Sub New(ByVal aCad As String)
+            aNombre = aCad
+            aAlto = 0
+            aAncho = 1
+            aOblicua = 0
+            aAnotativo = AnnotativeStates.True
+            aDibujo = Nothing
+        End Sub
+
+    End Class
+
+
+    ''' <summary>
+    ''' Propiedades de una capa.
+    ''' </summary>
+    Partial Public NotInheritable Class LayerProperties
+
+
+        Dim _nombre As String
+        Dim _color As Autodesk.AutoCAD.Colors.Color
+        Dim _indexColor As Short 'indexcolor
+        Dim _bloqueada As Nullable(Of Boolean)
+
+        Dim _descongelada As Nullable(Of Boolean)
+        Dim _imprimible As Nullable(Of Boolean)
+        Dim _visible As Nullable(Of Boolean)
+        Dim _tipoLinea As String
+        Dim _lineaTipoId As ObjectId
+        Dim _grosorLinea As Nullable(Of LineWeight)
+        Dim _material As String
+
+        Dim _transparencia As Transparency
+        Dim aDibujo As ObjectId
+
+        ''' <summary>
+        ''' Crea una instancia de Capa
+        ''' </summary>
+        ''' <param name="aCad"></param>
+        Sub New(ByVal aCad As String)
+            ' Every optional setting starts as Nothing so an unset value can be told apart from an
+            ' explicit False or zero.
+            aNombre = aCad
+            aColor = Nothing
+            aBloqueada = Nothing
+            aDescongelada = Nothing
+            aImprimible = Nothing
+            aVisible = Nothing
+            aTipoLinea_As = Nothing
+            aLineaTipo_id = Nothing
+            aGrosorLinea = Nothing
+            aMaterial = Nothing
+            ' ErrorValue is the starting method so no real transparency level is implied until one
+            ' is assigned.
+            aTransparencia = New Transparency(TransparencyMethod.ErrorValue)
+            aDibujo = Nothing
+        End Sub
+
+    End Class
+
+
+    <Obsolete("CLASE OBSOLETA. Sustituir por: cyvivexDatosBD")> _
+    Partial Public NotInheritable Class BlockReferenceLoader
+
+        Dim _idBlRef As ObjectId 'id del BloqueReferencia
+        Dim _bloqDin As Boolean 'TRUE si el bloque seleccionado es dinamico
+        Dim _obj As DBObject 'objeto del bloque de referencia
+        Dim _blRef As BlockReference 'Bloque de referencia
+        Dim _blTblRec As BlockTableRecord 'BlockTableRecord del bloque de referencia
+        Dim _blRefProps As DynamicBlockReferencePropertyCollection 'propiedades del bloque de referencia
+        Dim _nombreLay As String 'Nombre de capa
+        Dim _nombreBlq As String 'Nombre del bloque
+        Dim _lmBlq As Integer 'Longitud del nombreBloque
+
+        ''' <summary>
+        ''' Crear un nombreBloque
+        ''' </summary>
+        ''' <param name="aidBlRef">Bloque de referencia</param>
+        Sub New(ByVal aidBlRef As ObjectId)
+            Dim acDoc As Document = Autodesk.AutoCAD.ApplicationServices.Application.DocumentManager.MdiActiveDocument
+            Dim acCurDb As Database = acDoc.Database
+            Dim acCurEd As Editor = acDoc.Editor
+            Dim acTransMng As Autodesk.AutoCAD.ApplicationServices.TransactionManager = acDoc.TransactionManager
+            ' The transaction starts outside Try so Finally can always dispose it.
+            Dim acTrans As Transaction = acTransMng.StartTransaction()
+
+            ' Set before any exit so an early return leaves the block marked as not dynamic.
+            MyClass.aBloqDin = False
+            MyClass.aID = aidBlRef
+
+            Try
+                MyClass.aObj = DynamicBlockTools.aln(MyClass.aID, acTrans, OpenMode.ForRead)
+
+                ' Each Exit Sub before Commit ends without committing. Disposing an uncommitted
+                ' transaction aborts it, which loses nothing because the objects opened here are
+                ' opened ForRead.
+                If Not DynamicBlockTools.alo(MyClass.aObj) Then Exit Sub
+                MyClass.aBlRef = CType(MyClass.aObj, BlockReference)
+
+                'En la tabla de bloques, obtenemos el bloque de referencia
+                If Not SingletonHolder442.cac(MyClass.aBlRef) Then Exit Sub
+                MyClass.aBlTblRec = CType(acTrans.GetObject(MyClass.aBlRef.BlockTableRecord, OpenMode.ForRead), BlockTableRecord)
+
+                'Almacenamos los datos de la instancia (bloque de referencia seleccionado)
+                MyClass.aBloqDin = (MyClass.aBlTblRec.IsDynamicBlock)
+                MyClass.aNombreLay = MyClass.aBlRef.Layer
+                MyClass.aNombreBlq = SingletonHolder351.btc(MyClass.aBlRef) 'Nombre del bloque
+                MyClass.aBlRefProps = MyClass.aBlRef.DynamicBlockReferencePropertyCollection 'Propiedades del bloque de referencia
+                MyClass.aBloqDin = True
+
+                ' Reached only when every check above passed.
+                acTrans.Commit()
+
+            Catch ex As Autodesk.AutoCAD.Runtime.Exception
+                ' Only AutoCAD runtime exceptions are reported here; any other exception
+                ' propagates after Finally disposes the transaction.
+                acCurEd.WriteMessage(SingletonHolder52.dei(EmbeddedResourceLoader.agn(2325), ex.Message))
+                Exit Sub
+            Finally
+                acTrans.Dispose()
+            End Try
+        End Sub
+
+
+    End Class
+
+
+    Public NotInheritable Class BlockCollector
+
+
+        Dim aObj As DBObject
+        Dim aBlRef As BlockReference
+        Dim aBlTblRec As BlockTableRecord
+        Dim aNombreLay As String
+        Dim aNombreBlq As String
+        Dim aLMBlq As Integer
+        Dim aAtList As ObjectIdCollection
+        Dim aAtRefList As List(Of DynamicBlockProperty)
+
+        ''' <summary>
+        ''' Both lists exist from construction, so callers can add to them without checking for
+        ''' Nothing.
+        ''' </summary>
+        Sub New()
+            aAtList = New ObjectIdCollection
+            aAtRefList = New List(Of DynamicBlockProperty)
+        End Sub
+
+
+    End Class
+
+
+    Public NotInheritable Class DynamicBlockProperty
+
+
+        Public PropertyId As ObjectId
+        Public PropertyName As String
+        Public Description As String
+        Public Sequence As Short
+        Public IsReadOnly As Boolean
+        Public IsVisible As Boolean
+        Public Units As DynamicBlockReferencePropertyUnitsType
+        Public DefaultValue As Object
+        Private aPropertyAToR As Object = New Object()
+        Private aListFCharAllow As List(Of Object)
+
+        ''' <summary>
+        ''' Each value is read once, so later changes to the source property are not reflected in
+        ''' these fields.
+        ''' </summary>
+        Sub New(ByVal atts As Autodesk.AutoCAD.DatabaseServices.DynamicBlockReferenceProperty)
+            MyClass.aListFCharAllow = New List(Of Object)
+            MyClass.PropertyId = atts.BlockId
+            MyClass.PropertyName = atts.PropertyName
+            MyClass.Description = atts.Description
+            MyClass.Sequence = atts.PropertyTypeCode
+            MyClass.IsReadOnly = atts.ReadOnly
+            MyClass.IsVisible = atts.Show
+            MyClass.Units = atts.UnitsType
+            MyClass.DefaultValue = atts.Value
+            ' Allowed values are kept twice: element by element here and as a shallow array copy
+            ' below. An empty allowed set leaves both empty.
+            For Each v As Object In atts.GetAllowedValues()
+                MyClass.aListFCharAllow.Add(v)
+            Next
+            MyClass.aPropertyAToR = atts.GetAllowedValues().Clone()
+        End Sub
+
+
+    End Class
+
+
+End Class

@@ -1,0 +1,32 @@
+Imports Autodesk.AutoCAD.ApplicationServices
+Imports Autodesk.AutoCAD.DatabaseServices
+Imports Autodesk.AutoCAD.EditorInput
+
+
+''' <summary>
+''' Capa de encuadre de vistas.
+''' </summary>
+Partial Public NotInheritable Class LayoutContext
+
+
+    Dim aLayoutManager As LayoutManager
+    Dim aLayout As Layout
+    Dim aBlTblRec As BlockTableRecord
+    Dim aIndice As Integer
+    Dim aProtected_Bloqueada As Boolean
+    Dim aProtected_Visible As Boolean
+    Dim aProtected_Name As String
+    Dim aProtected_Id As ObjectId
+    Dim aProtected_Desplazada As Boolean
+    Dim aViewport As Viewport
+    Dim aViewportActivo As Boolean
+    Dim aProtected_Parte As Integer
+    Dim aViewportId As ObjectId
+    Dim aNombreLayout As String
+
+    Sub New()
+        dgn()
+    End Sub
+
+
+End Class
