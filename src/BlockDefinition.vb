@@ -55,4 +55,36 @@ Partial Public Class BlockDefinition
         pObjId = id
         pNombre = pTblRec.Name
     End Sub
+
+    Public ReadOnly Property Nombre As String
+        Get
+            Return pNombre
+        End Get
+    End Property
+
+    Public ReadOnly Property BlRec As List(Of BlockReferenceInfo)
+        Get
+            Return pBlRec
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Reads the record and its references; for a dynamic block also those of its anonymous records.
+    ''' </summary>
+    Private Sub Inicializar(ByVal id As ObjectId, ByVal tr As Transaction)
+        pTblRec = CType(tr.GetObject(id, OpenMode.ForRead), BlockTableRecord)
+        pObjId = id
+        pNombre = pTblRec.Name
+        Dim registros As New List(Of BlockTableRecord) From {pTblRec}
+        If pTblRec.IsDynamicBlock Then
+            For Each anonId As ObjectId In pTblRec.GetAnonymousBlockIds()
+                registros.Add(CType(tr.GetObject(anonId, OpenMode.ForRead), BlockTableRecord))
+            Next
+        End If
+        For Each registro As BlockTableRecord In registros
+            For Each refId As ObjectId In registro.GetBlockReferenceIds(True, False)
+                pBlRec.Add(BlockReferenceInfo.Crear(refId, tr))
+            Next
+        Next
+    End Sub
 End Class

@@ -72,6 +72,28 @@ Partial Public Class BlockReferenceInfo
         End If
     End Sub
 
+    Friend Shared Function Crear(ByVal id As ObjectId, ByVal tr As Transaction) As BlockReferenceInfo
+        Return New BlockReferenceInfo(id, tr)
+    End Function
+
+    Public ReadOnly Property ObjId As ObjectId
+        Get
+            Return pObjId
+        End Get
+    End Property
+
+    Public ReadOnly Property Valido As Boolean
+        Get
+            Return pValido
+        End Get
+    End Property
+
+    Public ReadOnly Property EsDinamico As Boolean
+        Get
+            Return pEsDinamico
+        End Get
+    End Property
+
     ''' <summary>
     ''' Equality depends only on ObjectId; two instances with the same id are equal whatever their
     ''' other fields hold.

@@ -46,4 +46,11 @@ Partial Public Class BlockSelectionForm
 
     End Sub
 
+    Private Sub ConfigurarFormulario()
+        Me.Text = AppTitle & VersionSuffix
+        TTip.SetToolTip(btTodo, Messages.TIP_btTodos)
+        TTip.SetToolTip(btNinguno, Messages.TIP_btNinguno)
+        TTip.SetToolTip(cbInforme, Messages.TIP_informe)
+    End Sub
+
 End Class

@@ -44,6 +44,10 @@ Partial Public NotInheritable Class MenuEntry
         dgq()
     End Sub
 
+    Private Sub dgq()
+        MyClass.tsbtn = New Windows.Forms.ToolStripMenuItem(aLabel, aImage) With {.Tag = code}
+    End Sub
+
 End Class
 
 
@@ -109,6 +113,10 @@ Partial Public NotInheritable Class MenuItemDescriptor
         MyClass.aLabel = s
         MyClass.code = c
     End Sub
+
+    Private Shared Function aom(ByVal t As Integer) As NativeMenu.MenuFlags
+        Return CType(t, NativeMenu.MenuFlags)
+    End Function
 
 End Class
 

@@ -10,6 +10,14 @@ Partial Public NotInheritable Class DynamicBlockTools
     Private Sub New()
     End Sub
 
+    Friend Shared Function aln(ByVal id As ObjectId, ByVal tr As Transaction, ByVal modo As OpenMode) As DBObject
+        Return tr.GetObject(id, modo)
+    End Function
+
+    Friend Shared Function alo(ByVal obj As DBObject) As Boolean
+        Return TypeOf obj Is BlockReference
+    End Function
+
 
     ''' <summary>
     ''' Informacion y propiedades resumidas del objeto Database
@@ -43,17 +51,17 @@ Partial Public NotInheritable Class DynamicBlockTools
     ''' </summary>
     Partial Public NotInheritable Class AnnotativeStyle
 
-        Dim Nombre As String
+        Dim aNombre As String
 
         Dim Fuente As String
 
-        Dim Alto As Double
+        Dim aAlto As Double
 
-        Dim Ancho As Double
+        Dim aAncho As Double
 
-        Dim Oblicua As Double
+        Dim aOblicua As Double
 
-        Dim annotStateType As AnnotativeStates
+        Dim aAnotativo As AnnotativeStates
 
         Dim aDibujo As ObjectId
 
@@ -79,20 +87,20 @@ Partial Public NotInheritable Class DynamicBlockTools
     Partial Public NotInheritable Class LayerProperties
 
 
-        Dim _nombre As String
-        Dim _color As Autodesk.AutoCAD.Colors.Color
+        Dim aNombre As String
+        Dim aColor As Autodesk.AutoCAD.Colors.Color
         Dim _indexColor As Short 'indexcolor
-        Dim _bloqueada As Nullable(Of Boolean)
+        Dim aBloqueada As Nullable(Of Boolean)
 
-        Dim _descongelada As Nullable(Of Boolean)
-        Dim _imprimible As Nullable(Of Boolean)
-        Dim _visible As Nullable(Of Boolean)
-        Dim _tipoLinea As String
-        Dim _lineaTipoId As ObjectId
-        Dim _grosorLinea As Nullable(Of LineWeight)
-        Dim _material As String
+        Dim aDescongelada As Nullable(Of Boolean)
+        Dim aImprimible As Nullable(Of Boolean)
+        Dim aVisible As Nullable(Of Boolean)
+        Dim aTipoLinea_As As String
+        Dim aLineaTipo_id As ObjectId
+        Dim aGrosorLinea As Nullable(Of LineWeight)
+        Dim aMaterial As String
 
-        Dim _transparencia As Transparency
+        Dim aTransparencia As Transparency
         Dim aDibujo As ObjectId
 
         ''' <summary>
@@ -124,15 +132,15 @@ Partial Public NotInheritable Class DynamicBlockTools
     <Obsolete("CLASE OBSOLETA. Sustituir por: cyvivexDatosBD")> _
     Partial Public NotInheritable Class BlockReferenceLoader
 
-        Dim _idBlRef As ObjectId 'id del BloqueReferencia
-        Dim _bloqDin As Boolean 'TRUE si el bloque seleccionado es dinamico
-        Dim _obj As DBObject 'objeto del bloque de referencia
-        Dim _blRef As BlockReference 'Bloque de referencia
-        Dim _blTblRec As BlockTableRecord 'BlockTableRecord del bloque de referencia
-        Dim _blRefProps As DynamicBlockReferencePropertyCollection 'propiedades del bloque de referencia
-        Dim _nombreLay As String 'Nombre de capa
-        Dim _nombreBlq As String 'Nombre del bloque
-        Dim _lmBlq As Integer 'Longitud del nombreBloque
+        Dim aID As ObjectId 'id del BloqueReferencia
+        Dim aBloqDin As Boolean 'TRUE si el bloque seleccionado es dinamico
+        Dim aObj As DBObject 'objeto del bloque de referencia
+        Dim aBlRef As BlockReference 'Bloque de referencia
+        Dim aBlTblRec As BlockTableRecord 'BlockTableRecord del bloque de referencia
+        Dim aBlRefProps As DynamicBlockReferencePropertyCollection 'propiedades del bloque de referencia
+        Dim aNombreLay As String 'Nombre de capa
+        Dim aNombreBlq As String 'Nombre del bloque
+        Dim aLMBlq As Integer 'Longitud del nombreBloque
 
         ''' <summary>
         ''' Crear un nombreBloque

@@ -20,4 +20,23 @@ Partial Class ItemSelectionForm
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents CMenu1 As System.Windows.Forms.ContextMenuStrip
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.CMenu1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        '
+        'ItemSelectionForm
+        '
+        Me.ClientSize = New System.Drawing.Size(120, 40)
+        Me.Name = "ItemSelectionForm"
+        Me.ShowInTaskbar = False
+    End Sub
+
+    Friend Function InitializeComponent2() As System.Windows.Forms.ContextMenuStrip
+        Return Me.CMenu1
+    End Function
 End Class

@@ -28,5 +28,22 @@ Partial Public NotInheritable Class LayoutContext
         dgn()
     End Sub
 
+    Private Sub dgn()
+        aLayoutManager = Nothing
+        aLayout = Nothing
+        aBlTblRec = Nothing
+        aIndice = 0
+        aProtected_Bloqueada = False
+        aProtected_Visible = False
+        aProtected_Name = Nothing
+        aProtected_Id = Nothing
+        aProtected_Desplazada = False
+        aViewport = Nothing
+        aViewportActivo = False
+        aProtected_Parte = 0
+        aViewportId = Nothing
+        aNombreLayout = Nothing
+    End Sub
+
 
 End Class

@@ -12,6 +12,15 @@ Partial Public NotInheritable Class DisplaySettings
     dgi()
   End Sub
 
+  Private Sub dgi()
+    RectSelDisp = 0
+    RectSelInvert = False
+    RectSelWidth = 0
+    RectSelHeight = 0
+    Rotacion = 0
+    CambioLayer = False
+  End Sub
+
 End Class
 
 
@@ -21,6 +30,10 @@ Public NotInheritable Class Utilities
     ''' The private constructor blocks instances; only shared members can be used.
     ''' </summary>
     Private Sub New()
+    End Sub
+
+    Public Shared Sub MostrarMensaje(ByVal texto As String)
+        Autodesk.AutoCAD.ApplicationServices.Application.ShowAlertDialog(texto)
     End Sub
 
 End Class
@@ -118,6 +131,30 @@ Partial Public NotInheritable Class RegistryHistory
         Next
     End Sub
 
+
+    Friend ReadOnly Property Recientes As List(Of String)
+        Get
+            Return aRecientes
+        End Get
+    End Property
+
+    Private Sub dgl()
+        aPos = New Dictionary(Of String, HistoryEntry)
+        aRecientes = New List(Of String)
+        aAc = New Windows.Forms.AutoCompleteStringCollection
+    End Sub
+
+    ''' <summary>
+    ''' Opens, creating it where missing, the current user's key RegistryKeyPath\SubKey.
+    ''' </summary>
+    Private Function aCargarReg(ByVal SubKey As String, ByVal rName As String, ByVal Nombre As String, ByVal vMax As String) As Microsoft.Win32.RegistryKey
+        aName = SubKey
+        aValue = rName
+        aTime = Nombre
+        aMax = If(IsNumeric(vMax), CInt(vMax), DefaultLimit)
+        Dim ruta As String = RegistryKeyPath.Substring(Microsoft.Win32.Registry.CurrentUser.Name.Length + 1)
+        Return Microsoft.Win32.Registry.CurrentUser.CreateSubKey(ruta & "\" & SubKey)
+    End Function
 
     Friend Structure HistoryEntry
 
