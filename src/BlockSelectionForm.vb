@@ -46,6 +46,40 @@ Partial Public Class BlockSelectionForm
 
     End Sub
 
+    Friend ReadOnly Property SelecBloques As List(Of String)
+        Get
+            Return _SelecBloques
+        End Get
+    End Property
+
+    Private Sub BlockSelectionForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        For Each blq As KeyValuePair(Of String, BlockDefinition) In _Blqs
+            lvBloques.Items.Add(New ListViewItem(New String() {"", blq.Key, blq.Value.BlRec.Count.ToString()}) With {.Name = blq.Key, .Checked = True})
+        Next
+        lvBloques_ItemChecked(Nothing, Nothing)
+    End Sub
+
+    Private Sub lvBloques_ItemChecked(ByVal sender As Object, ByVal e As ItemCheckedEventArgs) Handles lvBloques.ItemChecked
+        lbSelec.Text = String.Format("{0} de {1} bloques seleccionados", lvBloques.CheckedItems.Count, _numBlqs)
+    End Sub
+
+    Private Sub btTodo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btTodo.Click, btNinguno.Click
+        For Each item As ListViewItem In lvBloques.Items
+            item.Checked = (sender Is btTodo)
+        Next
+    End Sub
+
+    Private Sub btOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btOK.Click
+        For Each item As ListViewItem In lvBloques.CheckedItems
+            _SelecBloques.Add(item.Name)
+        Next
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+    End Sub
+
+    Private Sub btAcerca_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btAcerca.Click
+        MessageBox.Show(AppTitle & VersionSuffix & Environment.NewLine & Copyright, AppTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
     Private Sub ConfigurarFormulario()
         Me.Text = AppTitle & VersionSuffix
         TTip.SetToolTip(btTodo, Messages.TIP_btTodos)

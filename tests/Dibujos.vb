@@ -17,3 +17,21 @@ Friend Module Dibujos
     End Function
 
 End Module
+
+''' <summary>
+''' Answers the next dialog of type T from Application.Idle, as a user would.
+''' </summary>
+Friend Module Dialogos
+
+    Friend Sub Responder(Of T As Form)(ByVal accion As Action(Of T))
+        Dim manejador As EventHandler = Nothing
+        manejador = Sub(s, e)
+                        Dim dlg As T = Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList().OfType(Of T)().FirstOrDefault()
+                        If dlg Is Nothing OrElse Not dlg.Visible Then Return
+                        RemoveHandler Windows.Forms.Application.Idle, manejador
+                        accion(dlg)
+                    End Sub
+        AddHandler Windows.Forms.Application.Idle, manejador
+    End Sub
+
+End Module
