@@ -208,5 +208,6 @@ Partial Class BlockSelectionForm
         Me.TableLayoutPanel2.ResumeLayout(False)
         Me.TableLayoutPanel1.ResumeLayout(False)
         Me.ResumeLayout(False)
+        Me.PerformLayout()
     End Sub
 End Class
