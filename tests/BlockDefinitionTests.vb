@@ -26,17 +26,10 @@ Public Class BlockDefinitionTests
     Public Sub UnIdDesconocidoMuestraElAvisoYDejaLaDefinicionVacia()
         Dim deOtroDibujo As ObjectId = IdDe(Abrir(), "Puerta")
         Abrir()
-        Dim salida As New IO.StringWriter
-        Dim consola As IO.TextWriter = Console.Out
-        Console.SetOut(salida)
-        Try
-            Dim def As New BlockDefinition(deOtroDibujo)
-            Assert.Null(def.Nombre)
-            Assert.Empty(def.BlRec)
-        Finally
-            Console.SetOut(consola)
-        End Try
-        Assert.Contains("eUnknownHandle", salida.ToString())
+        Dim def As BlockDefinition = Nothing
+        Assert.Contains("eUnknownHandle", Salida(Sub() def = New BlockDefinition(deOtroDibujo)))
+        Assert.Null(def.Nombre)
+        Assert.Empty(def.BlRec)
     End Sub
 
 End Class

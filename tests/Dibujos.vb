@@ -10,6 +10,21 @@ Friend Module Dibujos
         Return Application.DocumentManager.Open(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, archivo)).Database
     End Function
 
+    ''' <summary>
+    ''' What the action writes to standard output, where the command line and the alert dialog write.
+    ''' </summary>
+    Friend Function Salida(ByVal accion As Action) As String
+        Dim escritor As New IO.StringWriter
+        Dim consola As IO.TextWriter = Console.Out
+        Console.SetOut(escritor)
+        Try
+            accion()
+        Finally
+            Console.SetOut(consola)
+        End Try
+        Return escritor.ToString()
+    End Function
+
     Friend Function IdDe(ByVal db As Database, ByVal bloque As String) As ObjectId
         Using tr As Transaction = db.TransactionManager.StartTransaction()
             Return CType(tr.GetObject(db.BlockTableId, OpenMode.ForRead), BlockTable)(bloque)
@@ -23,7 +38,7 @@ End Module
 ''' </summary>
 Friend Module Dialogos
 
-    Friend Sub Responder(Of T As Form)(ByVal accion As Action(Of T))
+    Friend Function Responder(Of T As Form)(ByVal accion As Action(Of T)) As EventHandler
         Dim manejador As EventHandler = Nothing
         manejador = Sub(s, e)
                         Dim dlg As T = Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList().OfType(Of T)().FirstOrDefault()
@@ -32,6 +47,7 @@ Friend Module Dialogos
                         accion(dlg)
                     End Sub
         AddHandler Windows.Forms.Application.Idle, manejador
-    End Sub
+        Return manejador
+    End Function
 
 End Module
