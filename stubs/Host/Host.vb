@@ -17,7 +17,10 @@ Module Host
         Dim plugIn As Assembly = Assembly.LoadFrom(args(1))
         ' The plug-in's own dependencies are looked up beside it.
         AddHandler AppDomain.CurrentDomain.AssemblyResolve,
-            Function(s, e) Assembly.LoadFrom(IO.Path.Combine(IO.Path.GetDirectoryName(plugIn.Location), New AssemblyName(e.Name).Name & ".dll"))
+            Function(s, e)
+                Dim file As String = IO.Path.Combine(IO.Path.GetDirectoryName(plugIn.Location), New AssemblyName(e.Name).Name & ".dll")
+                Return If(IO.File.Exists(file), Assembly.LoadFrom(file), Nothing)
+            End Function
         Dim apps As List(Of IExtensionApplication) = (From t In plugIn.GetTypes()
                                                       Where GetType(IExtensionApplication).IsAssignableFrom(t)
                                                       Select CType(Activator.CreateInstance(t), IExtensionApplication)).ToList()
