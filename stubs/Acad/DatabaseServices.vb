@@ -220,15 +220,17 @@ Namespace Autodesk.AutoCAD.DatabaseServices
 
         Default Public ReadOnly Property Item(ByVal name As String) As ObjectId
             Get
-                For Each id As ObjectId In _ids
-                    If String.Equals(CType(Database.GetObject(id), BlockTableRecord).Name, name, StringComparison.OrdinalIgnoreCase) Then Return id
-                Next
-                Throw New Runtime.Exception("eKeyNotFound")
+                If Not Has(name) Then Throw New Runtime.Exception("eKeyNotFound")
+                Return _ids.First(Function(id) Named(id, name))
             End Get
         End Property
 
         Public Function Has(ByVal name As String) As Boolean
-            Return _ids.Any(Function(id) String.Equals(CType(Database.GetObject(id), BlockTableRecord).Name, name, StringComparison.OrdinalIgnoreCase))
+            Return _ids.Any(Function(id) Named(id, name))
+        End Function
+
+        Private Function Named(ByVal id As ObjectId, ByVal name As String) As Boolean
+            Return String.Equals(CType(Database.GetObject(id), BlockTableRecord).Name, name, StringComparison.OrdinalIgnoreCase)
         End Function
 
         Public Function GetEnumerator() As List(Of ObjectId).Enumerator
