@@ -178,7 +178,7 @@ Friend NotInheritable Class NativeMenu
         Grayed = 1
         Disabled = 2
         Enabled = 0
-        Highlighted = 4
+        Highlighted = 128
         Popup = 16
         OwnerDraw = 256
         Separator = 2048

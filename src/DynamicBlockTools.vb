@@ -176,7 +176,6 @@ Partial Public NotInheritable Class DynamicBlockTools
                 MyClass.aNombreLay = MyClass.aBlRef.Layer
                 MyClass.aNombreBlq = SingletonHolder351.btc(MyClass.aBlRef) 'Nombre del bloque
                 MyClass.aBlRefProps = MyClass.aBlRef.DynamicBlockReferencePropertyCollection 'Propiedades del bloque de referencia
-                MyClass.aBloqDin = True
 
                 ' Reached only when every check above passed.
                 acTrans.Commit()
