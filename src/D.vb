@@ -8,10 +8,10 @@ Public NotInheritable Class ContextMenuHost
 
     Sub New()
         aSource = 0
-        ' cm must be created first, since n comes from its InitializeComponent2.
+        ' cm must be created first, since n is its CMenu1; the menu starts with its items emptied.
         MyClass.cm = New ItemSelectionForm
-        MyClass.n = cm.InitializeComponent2()
-        SingletonHolder052.dew(SingletonHolder138.bcq(n))
+        MyClass.n = cm.CMenu1
+        n.Items.Clear()
     End Sub
 
 End Class
@@ -109,14 +109,10 @@ Partial Public NotInheritable Class MenuItemDescriptor
     ''' <param name="t"></param>
     ''' <param name="c"></param>
     Sub New(ByVal s As String, ByVal t As Integer, ByVal c As Integer)
-        MyClass.aType = aom(t)
+        MyClass.aType = CType(t, NativeMenu.MenuFlags)
         MyClass.aLabel = s
         MyClass.code = c
     End Sub
-
-    Private Shared Function aom(ByVal t As Integer) As NativeMenu.MenuFlags
-        Return CType(t, NativeMenu.MenuFlags)
-    End Function
 
 End Class
 

@@ -10,14 +10,6 @@ Partial Public NotInheritable Class DynamicBlockTools
     Private Sub New()
     End Sub
 
-    Friend Shared Function aln(ByVal id As ObjectId, ByVal tr As Transaction, ByVal modo As OpenMode) As DBObject
-        Return tr.GetObject(id, modo)
-    End Function
-
-    Friend Shared Function alo(ByVal obj As DBObject) As Boolean
-        Return TypeOf obj Is BlockReference
-    End Function
-
 
     ''' <summary>
     ''' Informacion y propiedades resumidas del objeto Database
@@ -30,11 +22,11 @@ Partial Public NotInheritable Class DynamicBlockTools
         Dim dbDWG As Database
 
         ''' <summary>
-        ''' Takes the database from SingletonHolder201.bho so both constructors share one setup
+        ''' Takes HostApplicationServices.WorkingDatabase so both constructors share one setup
         ''' path.
         ''' </summary>
         Sub New()
-            MyClass.New(SingletonHolder201.bho())
+            MyClass.New(HostApplicationServices.WorkingDatabase)
         End Sub
         Sub New(ByVal DWG As Database)
             dbDWG = DWG
@@ -159,22 +151,22 @@ Partial Public NotInheritable Class DynamicBlockTools
             MyClass.aID = aidBlRef
 
             Try
-                MyClass.aObj = DynamicBlockTools.aln(MyClass.aID, acTrans, OpenMode.ForRead)
+                MyClass.aObj = acTrans.GetObject(MyClass.aID, OpenMode.ForRead)
 
                 ' Each Exit Sub before Commit ends without committing. Disposing an uncommitted
                 ' transaction aborts it, which loses nothing because the objects opened here are
                 ' opened ForRead.
-                If Not DynamicBlockTools.alo(MyClass.aObj) Then Exit Sub
+                If Not TypeOf MyClass.aObj Is BlockReference Then Exit Sub
                 MyClass.aBlRef = CType(MyClass.aObj, BlockReference)
 
                 'En la tabla de bloques, obtenemos el bloque de referencia
-                If Not SingletonHolder442.cac(MyClass.aBlRef) Then Exit Sub
+                If Not MyClass.aBlRef.IsDynamicBlock Then Exit Sub
                 MyClass.aBlTblRec = CType(acTrans.GetObject(MyClass.aBlRef.BlockTableRecord, OpenMode.ForRead), BlockTableRecord)
 
                 'Almacenamos los datos de la instancia (bloque de referencia seleccionado)
                 MyClass.aBloqDin = (MyClass.aBlTblRec.IsDynamicBlock)
                 MyClass.aNombreLay = MyClass.aBlRef.Layer
-                MyClass.aNombreBlq = SingletonHolder351.btc(MyClass.aBlRef) 'Nombre del bloque
+                MyClass.aNombreBlq = MyClass.aBlRef.Name 'Nombre del bloque
                 MyClass.aBlRefProps = MyClass.aBlRef.DynamicBlockReferencePropertyCollection 'Propiedades del bloque de referencia
 
                 ' Reached only when every check above passed.
@@ -183,7 +175,7 @@ Partial Public NotInheritable Class DynamicBlockTools
             Catch ex As Autodesk.AutoCAD.Runtime.Exception
                 ' Only AutoCAD runtime exceptions are reported here; any other exception
                 ' propagates after Finally disposes the transaction.
-                acCurEd.WriteMessage(SingletonHolder52.dei(EmbeddedResourceLoader.agn(2325), ex.Message))
+                acCurEd.WriteMessage(String.Format(EmbeddedResourceLoader.agn(2325), ex.Message))
                 Exit Sub
             Finally
                 acTrans.Dispose()

@@ -35,8 +35,4 @@ Partial Class ItemSelectionForm
         Me.Name = "ItemSelectionForm"
         Me.ShowInTaskbar = False
     End Sub
-
-    Friend Function InitializeComponent2() As System.Windows.Forms.ContextMenuStrip
-        Return Me.CMenu1
-    End Function
 End Class

@@ -96,8 +96,8 @@ Partial Public NotInheritable Class RegistryHistory
         MyClass.aListValName = MyClass.aReg.GetValueNames().ToList()
         ' An aMax of 0 or less loads nothing.
         For i = 0 To MyClass.aMax - 1
-            Dim TextoValor As String = SingletonHolder015.cxc(EmbeddedResourceLoader.agn(6936), MyClass.aValue, i)
-            Dim TiempoValor As String = SingletonHolder015.cxc(EmbeddedResourceLoader.agn(6936), MyClass.aTime, i)
+            Dim TextoValor As String = String.Format(EmbeddedResourceLoader.agn(6936), MyClass.aValue, i)
+            Dim TiempoValor As String = String.Format(EmbeddedResourceLoader.agn(6936), MyClass.aTime, i)
             If MyClass.aListValName.Contains(TextoValor) Then
                 If MyClass.aListValName.Contains(TiempoValor) Then
                     ' A slot is used only when its text is a String value and its count a DWord;
@@ -163,7 +163,7 @@ Partial Public NotInheritable Class RegistryHistory
         Public _usageCount As Integer
 
         Public Sub New(ByVal nombre As String, ByVal uso As Integer)
-            _key = SingletonHolder189.bgq(nombre)
+            _key = nombre.ToUpperInvariant()
             _displayName = nombre
             _usageCount = uso
         End Sub
