@@ -1,17 +1,18 @@
 Public NotInheritable Class ContextMenuHost
 
-    Dim cm As ItemSelectionForm
-    Dim n As Windows.Forms.ContextMenuStrip
-    Dim cc As Windows.Forms.ToolStripDropDownCloseReason
+    Dim formulario As ItemSelectionForm
+    Dim menu As Windows.Forms.ContextMenuStrip
+    Dim motivoCierre As Windows.Forms.ToolStripDropDownCloseReason
     Dim aSource As Integer
     Dim name As String
 
     Sub New()
         aSource = 0
-        ' cm must be created first, since n is its CMenu1; the menu starts with its items emptied.
-        MyClass.cm = New ItemSelectionForm
-        MyClass.n = cm.CMenu1
-        n.Items.Clear()
+        ' formulario must be created first, since menu is its CMenu1; the menu starts with its items
+        ' emptied.
+        MyClass.formulario = New ItemSelectionForm
+        MyClass.menu = formulario.CMenu1
+        menu.Items.Clear()
     End Sub
 
 End Class
@@ -29,22 +30,22 @@ Partial Public NotInheritable Class MenuEntry
     End Sub
 
     ''' <summary>
-    ''' dgq runs after aLabel and code are set; in this overload myOptions stays Nothing.
+    ''' CrearBoton runs after aLabel and code are set; in this overload myOptions stays Nothing.
     ''' </summary>
     Sub New(ByVal s As String, ByVal c As Integer)
         MyClass.aLabel = s
         MyClass.code = c
-        dgq()
+        CrearBoton()
     End Sub
 
     Sub New(ByVal s As String, ByVal c As Integer, ByVal t As HolderOptions)
         MyClass.myOptions = t
         MyClass.aLabel = s
         MyClass.code = c
-        dgq()
+        CrearBoton()
     End Sub
 
-    Private Sub dgq()
+    Private Sub CrearBoton()
         MyClass.tsbtn = New Windows.Forms.ToolStripMenuItem(aLabel, aImage) With {.Tag = code}
     End Sub
 

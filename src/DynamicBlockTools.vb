@@ -175,7 +175,7 @@ Partial Public NotInheritable Class DynamicBlockTools
             Catch ex As Autodesk.AutoCAD.Runtime.Exception
                 ' Only AutoCAD runtime exceptions are reported here; any other exception
                 ' propagates after Finally disposes the transaction.
-                acCurEd.WriteMessage(String.Format(EmbeddedResourceLoader.agn(2325), ex.Message))
+                acCurEd.WriteMessage(String.Format(EmbeddedResourceLoader.GetString(2325), ex.Message))
                 Exit Sub
             Finally
                 acTrans.Dispose()

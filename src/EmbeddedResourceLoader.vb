@@ -1,7 +1,7 @@
-' The strings that agn hands out are hidden in the original build and are not decoded here: agn
-' returns an empty string for each of them.
+' The strings that GetString hands out are hidden in the original build and are not decoded here:
+' it returns an empty string for each of them.
 Friend Module EmbeddedResourceLoader
-    Friend Function agn(ByVal n As Integer) As String
+    Friend Function GetString(ByVal n As Integer) As String
         Return ""
     End Function
 End Module

@@ -25,10 +25,10 @@ Partial Public NotInheritable Class LayoutContext
     Dim aNombreLayout As String
 
     Sub New()
-        dgn()
+        Inicializar()
     End Sub
 
-    Private Sub dgn()
+    Private Sub Inicializar()
         aLayoutManager = Nothing
         aLayout = Nothing
         aBlTblRec = Nothing

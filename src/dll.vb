@@ -9,10 +9,10 @@ Partial Public NotInheritable Class DisplaySettings
   Dim CambioLayer As Boolean
 
   Sub New()
-    dgi()
+    Inicializar()
   End Sub
 
-  Private Sub dgi()
+  Private Sub Inicializar()
     RectSelDisp = 0
     RectSelInvert = False
     RectSelWidth = 0
@@ -89,15 +89,15 @@ Partial Public NotInheritable Class RegistryHistory
 
     Sub New(ByVal SubKey As String, ByVal rName As String, ByVal Nombre As String, ByVal vMax As String)
         ' Runs before the loop, which needs aPos, Recientes and aAc to exist.
-        dgl()
+        Inicializar()
         aReg = MyClass.aCargarReg(SubKey, rName, Nombre, vMax)
         ' Value names are read once so the Contains checks below can guard GetValueKind, which
         ' throws for a missing value.
         MyClass.aListValName = MyClass.aReg.GetValueNames().ToList()
         ' An aMax of 0 or less loads nothing.
         For i = 0 To MyClass.aMax - 1
-            Dim TextoValor As String = String.Format(EmbeddedResourceLoader.agn(6936), MyClass.aValue, i)
-            Dim TiempoValor As String = String.Format(EmbeddedResourceLoader.agn(6936), MyClass.aTime, i)
+            Dim TextoValor As String = String.Format(EmbeddedResourceLoader.GetString(6936), MyClass.aValue, i)
+            Dim TiempoValor As String = String.Format(EmbeddedResourceLoader.GetString(6936), MyClass.aTime, i)
             If MyClass.aListValName.Contains(TextoValor) Then
                 If MyClass.aListValName.Contains(TiempoValor) Then
                     ' A slot is used only when its text is a String value and its count a DWord;
@@ -138,7 +138,7 @@ Partial Public NotInheritable Class RegistryHistory
         End Get
     End Property
 
-    Private Sub dgl()
+    Private Sub Inicializar()
         aPos = New Dictionary(Of String, HistoryEntry)
         aRecientes = New List(Of String)
         aAc = New Windows.Forms.AutoCompleteStringCollection
