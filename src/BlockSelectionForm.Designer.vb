@@ -36,7 +36,7 @@ Partial Class BlockSelectionForm
     Friend WithEvents cbInforme As System.Windows.Forms.CheckBox
     Friend WithEvents btAcerca As System.Windows.Forms.Button
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents TTip As Autodesk.Internal.Windows.ControlToolTip
+    Friend WithEvents TTip As System.Windows.Forms.ToolTip
 
     'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
     'Se puede modificar usando el Diseñador de Windows Forms.
@@ -59,7 +59,7 @@ Partial Class BlockSelectionForm
         Me.cbInforme = New System.Windows.Forms.CheckBox()
         Me.btOK = New System.Windows.Forms.Button()
         Me.btCancel = New System.Windows.Forms.Button()
-        Me.TTip = New Autodesk.Internal.Windows.ControlToolTip(Me.components)
+        Me.TTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.tlpPrincipal.SuspendLayout()
         Me.TableLayoutPanel2.SuspendLayout()
         Me.TableLayoutPanel1.SuspendLayout()

@@ -1,4 +1,4 @@
-' Stands in for AutoCAD's managed API (runtime, editor, colours and tooltips), which cannot be had here.
+' Stands in for AutoCAD's managed API (runtime, editor and colours), which cannot be had here.
 
 Namespace Autodesk.AutoCAD.Runtime
 
@@ -45,19 +45,6 @@ End Namespace
 Namespace Autodesk.AutoCAD.Colors
 
     Public NotInheritable Class Color
-    End Class
-
-End Namespace
-
-Namespace Autodesk.Internal.Windows
-
-    ''' <summary>Hands on to WinForms' ToolTip.</summary>
-    Public Class ControlToolTip
-        Inherits System.Windows.Forms.ToolTip
-
-        Public Sub New(ByVal container As System.ComponentModel.IContainer)
-            MyBase.New(container)
-        End Sub
     End Class
 
 End Namespace
