@@ -222,15 +222,15 @@ Partial Public NotInheritable Class DynamicBlockTools
         Public IsVisible As Boolean
         Public Units As DynamicBlockReferencePropertyUnitsType
         Public DefaultValue As Object
-        Private aPropertyAToR As Object = New Object()
-        Private aListFCharAllow As List(Of Object)
+        Private aPermitidos As Object = New Object()
+        Private aListaPermitidos As List(Of Object)
 
         ''' <summary>
         ''' Each value is read once, so later changes to the source property are not reflected in
         ''' these fields.
         ''' </summary>
         Sub New(ByVal atts As Autodesk.AutoCAD.DatabaseServices.DynamicBlockReferenceProperty)
-            MyClass.aListFCharAllow = New List(Of Object)
+            MyClass.aListaPermitidos = New List(Of Object)
             MyClass.PropertyId = atts.BlockId
             MyClass.PropertyName = atts.PropertyName
             MyClass.Description = atts.Description
@@ -242,9 +242,9 @@ Partial Public NotInheritable Class DynamicBlockTools
             ' Allowed values are kept twice: element by element here and as a shallow array copy
             ' below. An empty allowed set leaves both empty.
             For Each v As Object In atts.GetAllowedValues()
-                MyClass.aListFCharAllow.Add(v)
+                MyClass.aListaPermitidos.Add(v)
             Next
-            MyClass.aPropertyAToR = atts.GetAllowedValues().Clone()
+            MyClass.aPermitidos = atts.GetAllowedValues().Clone()
         End Sub
 
 
